@@ -1,0 +1,46 @@
+Public Class StartTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub ReadingsComeFromTheBatteryAndTheCalibration()
+        Dim frm = Start()
+        WaitFor(Function() frm.pctVal.Text = "Percent Remaining: 57%")
+        Assert.Equal("Status: Discharging", frm.stat.Text)
+        Assert.Equal("Time Remaining: 57 Minutes", frm.tRemain.Text)
+        SetBattery(57, True)
+        WaitFor(Function() frm.tRemain.Text = "Time Remaining: 43 Minutes")
+        Assert.Equal("Status: Plugged in and Charging", frm.stat.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DrainedPercentAddsToTheCalibrationKeptAcrossARestart()
+        Dim frm = Start()
+        WaitFor(Function() frm.pctVal.Text = "Percent Remaining: 57%")
+        SetBattery(56, False)
+        WaitFor(Function() frm.acculbl.Text = "Calibration file: 0.2% of 100%. Higher is better.")
+        Close(frm)
+        frm = Start()
+        WaitFor(Function() frm.acculbl.Text = "Calibration file: 0.2% of 100%. Higher is better.")
+    End Sub
+
+    <Fact>
+    Public Sub FirstStartMessageShowsUntilTheProgramWasClosedOnce()
+        Close(Start())
+        Close(Start())
+        Assert.Single(Messages, Function(m) m.StartsWith("You are running the most stable version"))
+    End Sub
+
+    <Fact>
+    Public Sub HelpAboutAndBatteryInfoOpenWithTheirContent()
+        Dim frm = Start()
+        OnUi(frm, Sub()
+                      frm.hlpMen.PerformClick()
+                      frm.AboutToolStripMenuItem.PerformClick()
+                      frm.BatteryInfoToolStripMenuItem.PerformClick()
+                  End Sub)
+        Assert.Contains("Time Remaining is worked out from the calibration", OpenForm(Of BatteryLife.Help).hlpTxtlbl.Text)
+        Assert.Equal("Build: 0.2.159 Beta 2", OpenForm(Of About).verlbl.Text)
+        Dim info = OpenForm(Of Batt_Info)()
+        Assert.Equal({"Charge: 57%", "Power Line: Offline", "Charge Status: 0"}, {info.chrglbl.Text, info.linelbl.Text, info.chrgstatlbl.Text})
+    End Sub
+End Class
