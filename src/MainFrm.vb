@@ -220,7 +220,7 @@ Public Class MainFrm
         Dim hour As Integer = 0
         If minIn > 59 Then
 
-            While minIn > 60
+            While minIn > 59
                 hour += 1
                 minIn += -60
             End While

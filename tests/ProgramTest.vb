@@ -31,16 +31,28 @@ Public MustInherit Class ProgramTest
     End Sub
 
     Protected Sub SetBattery(ByVal percent As Integer, ByVal online As Boolean)
-        Directory.CreateDirectory(Path.Combine(Battery, "BAT0"))
-        Directory.CreateDirectory(Path.Combine(Battery, "AC"))
-        File.WriteAllText(Path.Combine(Battery, "BAT0", "type"), "Battery")
-        File.WriteAllText(Path.Combine(Battery, "BAT0", "capacity"), percent.ToString)
-        File.WriteAllText(Path.Combine(Battery, "BAT0", "status"), If(online, "Charging", "Discharging"))
-        File.WriteAllText(Path.Combine(Battery, "AC", "type"), "Mains")
-        File.WriteAllText(Path.Combine(Battery, "AC", "online"), If(online, "1", "0"))
+        WriteBattery("BAT0", "type", "Battery")
+        WriteBattery("BAT0", "capacity", percent.ToString)
+        WriteBattery("BAT0", "status", If(online, "Charging", "Discharging"))
+        WriteBattery("AC", "type", "Mains")
+        WriteBattery("AC", "online", If(online, "1", "0"))
     End Sub
 
-    'Starts the program through its entry point and returns its main window once the first reading is in.
+    'Writes one of the battery's files, once the program is not reading it (Mono refuses to share it within a process).
+    Protected Sub WriteBattery(ByVal supply As String, ByVal name As String, ByVal value As String)
+        Directory.CreateDirectory(Path.Combine(Battery, supply))
+        Do
+            Try
+                File.WriteAllText(Path.Combine(Battery, supply, name), value)
+                Exit Do
+            Catch ex As IOException
+                Thread.Sleep(10)
+            End Try
+        Loop
+    End Sub
+
+    'Starts the program through its entry point and returns its main window once its first update is done
+    '(the one before the update thread's error handling: a bad reading there would end the program).
     Protected Function Start() As MainFrm
         program = New Thread(Sub() GetType(MainFrm).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
         program.SetApartmentState(ApartmentState.STA)
@@ -48,20 +60,27 @@ Public MustInherit Class ProgramTest
         Dim frm As MainFrm = Nothing
         WaitFor(Function()
                     frm = OpenForm(Of MainFrm)()
-                    Return frm IsNot Nothing AndAlso frm.remain.Visible
+                    Return frm IsNot Nothing AndAlso frm.errlbl.Text.EndsWith(".")
                 End Function)
         Return frm
     End Function
 
-    'Ends the program as a user closing its window does, and loads the settings again as a new start would.
-    'Mono loses the end of the message loop when the window closes inside the DoEvents of an update: it closes between updates.
-    Protected Sub Close(ByVal frm As MainFrm)
+    'Ends the program as a user closing its window does, or by the given step, and loads the settings again as a
+    'new start would. Mono loses the end of the message loop when the window closes inside the DoEvents of an
+    'update: it closes between updates.
+    Protected Sub Close(ByVal frm As MainFrm, Optional ByVal closing As Action = Nothing)
+        Dim closeStep As Action = If(closing, AddressOf frm.Close)
         Do Until frm.IsDisposed
-            OnUi(frm, Sub() If Not Environment.StackTrace.Contains("updatefrm") Then frm.Close())
+            OnUi(frm, Sub() If Not Environment.StackTrace.Contains("updatefrm") Then closeStep())
             Thread.Sleep(50)
         Loop
         Assert.True(program.Join(20000), "the program did not end")
         BatteryLife.My.MySettings.Default.Reload()
+    End Sub
+
+    'Raises a control's event as a user's action does.
+    Protected Sub Raise(ByVal control As Object, ByVal method As String)
+        control.GetType.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
     End Sub
 
     Protected Function OpenForm(Of T As Form)() As T

@@ -16,6 +16,7 @@ Public Class StartTests
     Public Sub DrainedPercentAddsToTheCalibrationKeptAcrossARestart()
         Dim frm = Start()
         WaitFor(Function() frm.pctVal.Text = "Percent Remaining: 57%")
+        Thread.Sleep(1500) 'a percent counts once the program has timed it for a while
         SetBattery(56, False)
         WaitFor(Function() frm.acculbl.Text = "Calibration file: 0.2% of 100%. Higher is better.")
         Close(frm)
