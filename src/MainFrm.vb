@@ -73,7 +73,7 @@ Public Class MainFrm
                         pctlvl += -10
                     End If
                 End If
-                If cpucount <> 0 Then
+                If cpucount <> 0 And remain.Value <> lstpct Then
                     If SystemInformation.PowerStatus.PowerLineStatus = PowerLineStatus.Online Then
                         If My.Settings.tims1.Count < 1000 Then
                             My.Settings.tims1.Add(cpucount / (remain.Value - lstpct))
