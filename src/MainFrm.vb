@@ -296,6 +296,11 @@ Public Class MainFrm
         If trd.IsAlive = False Then
             trd.Start()
         End If
+        If My.Settings.startupdate Then
+            Me.Enabled = False
+            ChkUpMen_Click()
+            Me.Enabled = True
+        End If
 
 
     End Sub

@@ -11,15 +11,21 @@ Public MustInherit Class ProgramTest
     Protected Shared ReadOnly Answers As New Queue(Of DialogResult)
     Protected Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "batterylife-test")
     Protected ReadOnly Battery As String = Path.Combine(Folder, "battery")
-    Private program As Thread
+    Protected program As Thread
     Private Shared watcher As Thread
 
-    'Each test starts as on a new machine: no saved settings, a battery at 57 % on its own.
+    'Each test starts as on a new machine: no saved settings, a battery at 57 % on its own, the update server
+    'that tests/run.sh starts offering this version, and the updater in the working directory.
     Public Sub New()
         If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Folder, "data"))
         Environment.SetEnvironmentVariable("BATTERYLIFE_POWER_SUPPLY", Battery)
         SetBattery(57, False)
+        SetUpdate("0.2.159 Beta 2")
+        Dim stubs = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs")
+        File.Copy(Path.Combine(stubs, "Update.exe"), Path.Combine(Folder, "Update.exe"))
+        Environment.CurrentDirectory = Folder
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", 8432)
         BatteryLife.My.MySettings.Default.Reload()
         Messages.Clear()
         Answers.Clear()
@@ -38,6 +44,11 @@ Public MustInherit Class ProgramTest
         WriteBattery("AC", "online", If(online, "1", "0"))
     End Sub
 
+    'Sets the version that the stand-in update server offers.
+    Protected Sub SetUpdate(ByVal version As String)
+        File.WriteAllText(Path.Combine(Folder, "upd.txt"), version)
+    End Sub
+
     'Writes one of the battery's files, once the program is not reading it (Mono refuses to share it within a process).
     Protected Sub WriteBattery(ByVal supply As String, ByVal name As String, ByVal value As String)
         Directory.CreateDirectory(Path.Combine(Battery, supply))
@@ -54,9 +65,7 @@ Public MustInherit Class ProgramTest
     'Starts the program through its entry point and returns its main window once its first update is done
     '(the one before the update thread's error handling: a bad reading there would end the program).
     Protected Function Start() As MainFrm
-        program = New Thread(Sub() GetType(MainFrm).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
-        program.SetApartmentState(ApartmentState.STA)
-        program.Start()
+        Launch()
         Dim frm As MainFrm = Nothing
         WaitFor(Function()
                     frm = OpenForm(Of MainFrm)()
@@ -64,6 +73,12 @@ Public MustInherit Class ProgramTest
                 End Function)
         Return frm
     End Function
+
+    Protected Sub Launch()
+        program = New Thread(Sub() GetType(MainFrm).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
+        program.SetApartmentState(ApartmentState.STA)
+        program.Start()
+    End Sub
 
     'Ends the program as a user closing its window does, or by the given step, and loads the settings again as a
     'new start would. Mono loses the end of the message loop when the window closes inside the DoEvents of an

@@ -43,5 +43,8 @@ Public Class StartTests
         Assert.Equal("Build: 0.2.159 Beta 2", OpenForm(Of About).verlbl.Text)
         Dim info = OpenForm(Of Batt_Info)()
         Assert.Equal({"Charge: 57%", "Power Line: Offline", "Charge Status: 0"}, {info.chrglbl.Text, info.linelbl.Text, info.chrgstatlbl.Text})
+        For Each window As Form In {OpenForm(Of BatteryLife.Help), OpenForm(Of About), info}
+            OnUi(window, AddressOf window.Close) 'they would outlive this run of the program in the test's process
+        Next
     End Sub
 End Class
