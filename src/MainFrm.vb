@@ -205,7 +205,7 @@ Public Class MainFrm
                     client.EnableSsl = True
                     Message = New Net.Mail.MailMessage()
                     Message.From = New System.Net.Mail.MailAddress("software@batterylife.example")
-                    Message.To.Add("to email address")
+                    Message.To.Add("developer@batterylife.example")
                     Message.Subject = "Error Email"
                     Message.Body = errorStr
                     client.Send(Message)

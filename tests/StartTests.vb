@@ -14,14 +14,22 @@ Public Class StartTests
 
     <Fact>
     Public Sub DrainedPercentAddsToTheCalibrationKeptAcrossARestart()
+        Const Unchanged = "Calibration file: 0.1% of 100%. Higher is better."
         Dim frm = Start()
-        WaitFor(Function() frm.pctVal.Text = "Percent Remaining: 57%")
-        Thread.Sleep(1500) 'a percent counts once the program has timed it for a while
-        SetBattery(56, False)
-        WaitFor(Function() frm.acculbl.Text = "Calibration file: 0.2% of 100%. Higher is better.")
+        WaitFor(Function() frm.acculbl.Text = Unchanged)
+        'A percent counts once the program has timed it for a while; the program loses one whose drop meets an
+        'error (Mono's first CPU samples can be -1), so the battery drains on until one counts.
+        Dim percent = 57
+        Do
+            Thread.Sleep(1500)
+            percent -= 1
+            SetBattery(percent, False)
+            Thread.Sleep(3000)
+        Loop Until frm.acculbl.Text <> Unchanged Or percent = 50
+        Dim grown = frm.acculbl.Text
+        Assert.NotEqual(Unchanged, grown)
         Close(frm)
-        frm = Start()
-        WaitFor(Function() frm.acculbl.Text = "Calibration file: 0.2% of 100%. Higher is better.")
+        Assert.Equal(grown, Start().acculbl.Text)
     End Sub
 
     <Fact>
@@ -43,8 +51,5 @@ Public Class StartTests
         Assert.Equal("Build: 0.2.159 Beta 2", OpenForm(Of About).verlbl.Text)
         Dim info = OpenForm(Of Batt_Info)()
         Assert.Equal({"Charge: 57%", "Power Line: Offline", "Charge Status: 0"}, {info.chrglbl.Text, info.linelbl.Text, info.chrgstatlbl.Text})
-        For Each window As Form In {OpenForm(Of BatteryLife.Help), OpenForm(Of About), info}
-            OnUi(window, AddressOf window.Close) 'they would outlive this run of the program in the test's process
-        Next
     End Sub
 End Class

@@ -24,9 +24,7 @@ Public Class UpdateTests
         WaitFor(Function() CInt(frm.errlbl.Text.Split(" "c)(0)) > errors)
     End Sub
 
-    'Mono sends the end of a program that exits while it starts to the first window thread of the process, so this
-    'test runs in a process of its own (tests/run.sh).
-    <Fact, Trait("Process", "Own")>
+    <Fact>
     Public Sub CheckAtStartStartsAnAvailableUpdate()
         SetUpdate("0.2.160 Beta 3")
         Launch()
