@@ -4,8 +4,8 @@
 # Each test runs in a process of its own: Mono sends the end of a program that exits through Application.Exit
 # to the first window thread of the process, which a second program in the same process would not have.
 set -e
-cd "$(dirname "$0")"
 if [ -z "$DISPLAY" ]; then exec xvfb-run -a sh "$0"; fi
+cd "$(dirname "$0")"
 dotnet build BatteryLife.Tests.vbproj
 npm install --prefix ../stubs --no-audit --no-fund
 cert-sync --user ../stubs/mailserver.pem > /dev/null
