@@ -1,10 +1,11 @@
 #!/bin/sh
-# Builds the program and its tests and runs the tests under Mono, under Xvfb where there is no display, with the
+# Builds the program and its tests and runs the tests under Mono, under Xvfb with the window manager jwm (minimising
+# needs one, and it has a tray) where there is no display, with the
 # stand-in update and mail servers answering from the tests' folder (mailserver.example must name 127.0.0.1).
 # Each test runs in a process of its own: Mono sends the end of a program that exits through Application.Exit
 # to the first window thread of the process, which a second program in the same process would not have.
 set -e
-if [ -z "$DISPLAY" ]; then exec xvfb-run -a sh "$0"; fi
+if [ -z "$DISPLAY" ]; then exec xvfb-run -a sh -c 'jwm & exec sh "$0"' "$0"; fi
 cd "$(dirname "$0")"
 dotnet build BatteryLife.Tests.vbproj
 npm install --prefix ../stubs --no-audit --no-fund
