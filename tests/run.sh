@@ -1,7 +1,7 @@
 #!/bin/sh
-# Builds the program and its tests and runs the tests under Mono, under Xvfb with the window manager jwm (minimising
-# needs one, and it has a tray) where there is no display, with the
-# stand-in update and mail servers answering from the tests' folder (mailserver.example must name 127.0.0.1).
+# Builds the program and its tests and runs the tests under Mono, with the stand-in update and mail servers answering
+# from the tests' folder (mailserver.example must name 127.0.0.1); where there is no display, under Xvfb with the
+# window manager jwm (minimising needs one, and it has a tray).
 # Each test runs in a process of its own: Mono sends the end of a program that exits through Application.Exit
 # to the first window thread of the process, which a second program in the same process would not have.
 set -e
