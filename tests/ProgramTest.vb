@@ -2,8 +2,6 @@
 'and answers its message boxes: the next queued answer, else OK.
 Imports System.Reflection
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Public MustInherit Class ProgramTest
     Implements IDisposable
 
