@@ -199,7 +199,7 @@ Public Class MainFrm
 
                     Dim client As New Net.Mail.SmtpClient()
                     Dim Message As New Net.Mail.MailMessage()
-                    client.Credentials = New System.Net.NetworkCredential("username", "password")
+                    client.Credentials = New System.Net.NetworkCredential(My.Settings.mailuser, My.Settings.mailpassword)
                     client.Port = 587
                     client.Host = "mailserver.example"
                     client.EnableSsl = True

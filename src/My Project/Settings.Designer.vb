@@ -73,6 +73,24 @@ Namespace My
                 Me("startupdate") = value
             End Set
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("username")>  _
+        Public ReadOnly Property mailuser() As String
+            Get
+                Return CType(Me("mailuser"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("password")>  _
+        Public ReadOnly Property mailpassword() As String
+            Get
+                Return CType(Me("mailpassword"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
