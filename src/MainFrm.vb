@@ -209,9 +209,9 @@ Public Class MainFrm
                     Message.Subject = "Error Email"
                     Message.Body = errorStr
                     client.Send(Message)
+                    MsgBox("Mail Sent, Thank You!")
                 Catch
                 End Try
-                MsgBox("Mail Sent, Thank You!")
             End If
         End If
         My.Settings.Save()
