@@ -256,7 +256,7 @@ Public Class MainFrm
         cpuloadarr.Add(curload)
         cpuLoad.Text = "CPU Load: " & curload & "%"
         CpuPB.Value = curload
-        If cpuloadarr.Count <= 20 Then
+        If cpuloadarr.Count >= 20 Then
             cpuavg = cpuavgcalc()
             cpuloadarr.Clear()
         End If
