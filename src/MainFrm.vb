@@ -306,10 +306,10 @@ Public Class MainFrm
     End Sub
     Private Sub ChkUpMen_Click() Handles ChkUpMen.Click
         Try
-            Dim FtpReq As WebRequest = WebRequest.Create(New Uri("http://batterylife.example/upd.txt"))
-            Dim FtpResp As WebResponse = FtpReq.GetResponse
-            Dim ftpLoad As Stream = FtpResp.GetResponseStream
-            Dim read As New StreamReader(ftpLoad)
+            Dim updReq As WebRequest = WebRequest.Create(New Uri("http://batterylife.example/upd.txt"))
+            Dim updResp As WebResponse = updReq.GetResponse
+            Dim updStream As Stream = updResp.GetResponseStream
+            Dim read As New StreamReader(updStream)
             Dim upVal As String = read.ReadLine
             If Not buldlbl.Text = upVal Then
 
