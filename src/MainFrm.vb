@@ -390,13 +390,13 @@ Public Class MainFrm
         exptxtloc.Filter = "text files (*.txt)|*.txt"
         exptxtloc.DefaultExt = "txt"
         If exptxtloc.ShowDialog() <> DialogResult.OK Then Exit Sub
-        Dim aclbat = New StreamWriter(exptxtloc.FileName)
+        Dim expWriter = New StreamWriter(exptxtloc.FileName)
         Dim cnt As Integer
         For cnt = 1 To 9
-            aclbat.WriteLine(cnt * 10 & "%:  " & My.Settings.pctlvldis(cnt))
+            expWriter.WriteLine(cnt * 10 & "%:  " & My.Settings.pctlvldis(cnt))
         Next
-        aclbat.WriteLine("Next percent level: " & pctlvl)
-        aclbat.Close()
+        expWriter.WriteLine("Next percent level: " & pctlvl)
+        expWriter.Close()
         If MsgBox("Saved to " & exptxtloc.FileName & " successfully. Open it now?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Process.Start(exptxtloc.FileName)
         End If
