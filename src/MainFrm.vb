@@ -184,8 +184,8 @@ Public Class MainFrm
 
     End Function
 
-    Private Delegate Sub runUpd(ByVal pct As Integer)
-    Private Sub Form1_FormClosed() Handles Me.FormClosed
+    Private Delegate Sub runUpd(ByVal ms As Integer)
+    Private Sub MainFrm_FormClosed() Handles Me.FormClosed
         Me.Visible = False
         Application.DoEvents()
         trd.Abort()
@@ -435,7 +435,7 @@ Public Class MainFrm
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click() Handles ExitToolStripMenuItem.Click
-        Form1_FormClosed()
+        MainFrm_FormClosed()
 
         Application.Exit()
     End Sub
