@@ -4,8 +4,8 @@ Imports System.Net
 Imports System.Management
 Public Class MainFrm
     Dim PC As New PerformanceCounter("Processor", "% Processor Time", "_Total")
-    Dim avg1 As Integer = 0
-    Dim avg0 As Integer = 0
+    Dim tot1 As Integer = 0
+    Dim tot0 As Integer = 0
     Dim trd As New System.Threading.Thread(AddressOf trdwork)
     Dim lstpct As Integer = 0
     Dim cpuavg As Integer = 0
@@ -21,11 +21,11 @@ Public Class MainFrm
         Dim roundpercenttime As Integer
         For Each v In My.Settings.tims1
             roundpercenttime = v
-            avg1 += roundpercenttime
+            tot1 += roundpercenttime
         Next
         For Each v In My.Settings.tims0
             roundpercenttime = v
-            avg0 += roundpercenttime
+            tot0 += roundpercenttime
         Next
         lstpct = SystemInformation.PowerStatus.BatteryLifePercent * 100
         pctlvl = Math.Round(lstpct / 10) * 10
@@ -77,12 +77,12 @@ Public Class MainFrm
                     If SystemInformation.PowerStatus.PowerLineStatus = PowerLineStatus.Online Then
                         If My.Settings.tims1.Count < 1000 Then
                             My.Settings.tims1.Add(cpucount / (remain.Value - lstpct))
-                            avg1 += cpucount / (remain.Value - lstpct)
+                            tot1 += cpucount / (remain.Value - lstpct)
                         End If
                     ElseIf SystemInformation.PowerStatus.PowerLineStatus = PowerLineStatus.Offline Then
                         If My.Settings.tims0.Count < 1000 Then
                             My.Settings.tims0.Add(cpucount / (lstpct - remain.Value))
-                            avg0 += cpucount / (lstpct - remain.Value)
+                            tot0 += cpucount / (lstpct - remain.Value)
                         End If
                         If remain.Value = pctlvl Or remain.Value < pctlvl Then
                             
@@ -143,7 +143,7 @@ Public Class MainFrm
             exptmrem = 0
             If Not My.Settings.pctlvldis(cnt).Contains("/") Then
 
-                exptmrem = (avg0 / My.Settings.tims0.Count) * (remain.Value - pctlvl)
+                exptmrem = (tot0 / My.Settings.tims0.Count) * (remain.Value - pctlvl)
                 cnt += -1
             Else
                 exptmrem = calclvl(cnt) * (remain.Value - pctlvl)
@@ -154,7 +154,7 @@ Public Class MainFrm
             While cnt >= 0
                 If Not My.Settings.pctlvldis(cnt).Contains("/") Then
 
-                    exptmrem += (avg0 / My.Settings.tims0.Count) * 10
+                    exptmrem += (tot0 / My.Settings.tims0.Count) * 10
                 Else
                     exptmrem += calclvl(cnt) * 10
                 End If
@@ -236,16 +236,16 @@ Public Class MainFrm
 
         If SystemInformation.PowerStatus.PowerLineStatus = PowerLineStatus.Online Then
             stat.Text = "Status: Plugged in and Charging"
-            tRemain.Text = "Time Remaining: " & timereturn(Math.Round(avg1 / My.Settings.tims1.Count / 60 * (100 - lstpct), 0))
-            notifIco.Text = "Time Remaining: " & remain.Value & "% - " & timereturn(Math.Round(avg1 / My.Settings.tims1.Count / 60 * (100 - lstpct), 0))
+            tRemain.Text = "Time Remaining: " & timereturn(Math.Round(tot1 / My.Settings.tims1.Count / 60 * (100 - lstpct), 0))
+            notifIco.Text = "Time Remaining: " & remain.Value & "% - " & timereturn(Math.Round(tot1 / My.Settings.tims1.Count / 60 * (100 - lstpct), 0))
             expTimelbl.ForeColor = Color.Red
             expTimelbl.Text = "Experimental Time Remaining: Only on battery."
             pctlvl = 123
         Else
             stat.Text = "Status: Discharging"
 
-            tRemain.Text = "Time Remaining: " & timereturn(Math.Round(((avg0 / My.Settings.tims0.Count) / 60) * lstpct, 0))
-            notifIco.Text = "Time Remaining: " & remain.Value & "% - " & timereturn(Math.Round(((avg0 / My.Settings.tims0.Count) / 60) * lstpct, 0))
+            tRemain.Text = "Time Remaining: " & timereturn(Math.Round(((tot0 / My.Settings.tims0.Count) / 60) * lstpct, 0))
+            notifIco.Text = "Time Remaining: " & remain.Value & "% - " & timereturn(Math.Round(((tot0 / My.Settings.tims0.Count) / 60) * lstpct, 0))
             expTimelbl.ForeColor = Color.Black
             calcexprem()
             expTimelbl.Text = "Experimental Time Remaining: " & timereturn(Math.Round(exptmrem / 60, 0))
