@@ -14,18 +14,14 @@ Public Class MainFrm
     Dim exptmrem As Integer = 0
     Dim errorStr As String = "Different errors are seperated by || Errors:"
     Dim numErrors As String = 0
-    Dim chrgstate = 10
     Dim cpuloadarr As New List(Of Integer)
     Private Sub trdwork()
         Dim cpucount As Integer = 0
-        Dim roundpercenttime As Integer
         For Each v In My.Settings.tims1
-            roundpercenttime = v
-            tot1 += roundpercenttime
+            tot1 += CInt(v)
         Next
         For Each v In My.Settings.tims0
-            roundpercenttime = v
-            tot0 += roundpercenttime
+            tot0 += CInt(v)
         Next
         lstpct = SystemInformation.PowerStatus.BatteryLifePercent * 100
         pctlvl = Math.Round(lstpct / 10) * 10
