@@ -199,7 +199,6 @@ Public Class MainFrm
                     client.Port = 587
                     client.Host = "mailserver.example"
                     client.EnableSsl = True
-                    Message = New Net.Mail.MailMessage()
                     Message.From = New System.Net.Mail.MailAddress("software@batterylife.example")
                     Message.To.Add("developer@batterylife.example")
                     Message.Subject = "Error Email"
