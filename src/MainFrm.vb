@@ -49,10 +49,10 @@ Public Class MainFrm
                         pctlvl = Math.Round(remain.Value / 10) * 10
 
                         If (pctlvl + 10) <> remain.Value Then
-                            pctlvl += -10
+                            pctlvl -= 10
                         End If
                         If remain.Value <> 100 Then
-                            pctlvl += -10
+                            pctlvl -= 10
                         End If
                         cpucount = 0
                         checktoonline = SystemInformation.PowerStatus.PowerLineStatus
@@ -63,10 +63,10 @@ Public Class MainFrm
                 If Not checktoonline = SystemInformation.PowerStatus.PowerLineStatus Then
                     pctlvl = Math.Round(remain.Value / 10) * 10
                     If (pctlvl + 10) <> remain.Value Then
-                        pctlvl += -10
+                        pctlvl -= 10
                     End If
                     If remain.Value <> 100 Then
-                        pctlvl += -10
+                        pctlvl -= 10
                     End If
                 End If
                 If cpucount <> 0 And remain.Value <> lstpct Then
@@ -88,7 +88,7 @@ Public Class MainFrm
                             Else
                                 My.Settings.pctlvldis(pctlvl / 10) += "/" & lvltotals / 10
                             End If
-                            pctlvl += -10
+                            pctlvl -= 10
                             lvltotals = (10 - (remain.Value - pctlvl)) * (cpucount / (lstpct - remain.Value))
 
                         ElseIf remain.Value > pctlvl And remain.Value < pctlvl + 10 Then
@@ -140,10 +140,10 @@ Public Class MainFrm
             If Not My.Settings.pctlvldis(cnt).Contains("/") Then
 
                 exptmrem = (tot0 / My.Settings.tims0.Count) * (remain.Value - pctlvl)
-                cnt += -1
+                cnt -= 1
             Else
                 exptmrem = calclvl(cnt) * (remain.Value - pctlvl)
-                cnt += -1
+                cnt -= 1
             End If
 
 
@@ -154,7 +154,7 @@ Public Class MainFrm
                 Else
                     exptmrem += calclvl(cnt) * 10
                 End If
-                cnt += -1
+                cnt -= 1
             End While
         Catch ex As Exception
             If Me.Visible = True Then
@@ -217,7 +217,7 @@ Public Class MainFrm
 
             While minIn > 59
                 hour += 1
-                minIn += -60
+                minIn -= 60
             End While
             Return hour & " Hours " & minIn & " Minutes"
         Else
