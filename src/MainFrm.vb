@@ -13,7 +13,7 @@ Public Class MainFrm
     Dim lvltotals As Integer = 0
     Dim exptmrem As Integer = 0
     Dim errorStr As String = "Different errors are seperated by || Errors:"
-    Dim numErrors As String = 0
+    Dim numErrors As Integer = 0
     Dim cpuloadarr As New List(Of Integer)
     Private Sub trdwork()
         Dim cpucount As Integer = 0
