@@ -274,7 +274,7 @@ Partial Class MainFrm
         'IcoSysTray
         '
         Me.IcoSysTray.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitToolStripMenuItem})
-        Me.IcoSysTray.Name = "ContextMenuStrip1"
+        Me.IcoSysTray.Name = "IcoSysTray"
         Me.IcoSysTray.Size = New System.Drawing.Size(93, 26)
         '
         'ExitToolStripMenuItem
